@@ -67,7 +67,7 @@ Partial Public Class TorroRa
             rbKlineProtocolKline.Checked = true
         Else if (bufferFlash(2061) And &H8) <> 0 Then
             rbOmnicommProtocolKline.Checked = true
-        Else if (bufferFlash(2062) And &H10) <> 0 Then
+        Else if (bufferFlash(2061) And &H10) <> 0 Then
             rbModBUSProtocolKline.Checked = true
         End If
 

@@ -17,6 +17,8 @@ Partial Public Class TorroRa
     Dim iKolFF As Integer 'Количество байт 'ff'
     Dim uiDetektorTar As UInt32 'Значение детектора тарировки
     Dim iTipPribora As Integer 'Тип прибора
+    Dim iVerFirmWare As Integer 'Версия прошивки
+    Dim iVerProtokol As Integer 'Версия протокола
 
     Private Sub TorroRa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If My.Settings.Language = "Eng" Then 'Прочитать последнюю настройку языка из файла настроек

@@ -227,6 +227,149 @@ Partial Public Class TorroRa
         sRaschetTablic()
     End Sub
 
+    ''' <summary>
+    ''' The twin of psKonfigKalibrTarir for types 52 and 53. It builds the configuration in the layout
+    ''' that sRazborFlashRS reads at 2048..2328, placed 1024 lower so that the move in sRaschetTablic
+    ''' puts it in place, and the strain-sensor map at 3096..3231 where it is read. Bytes that the form
+    ''' does not show keep what was read from the device.
+    ''' </summary>
+    Private Sub psKofigCAN()
+        Dim Q As Integer
+        Dim bRezhim As Byte
+
+        For Q = 0 To 8192
+            bufferFlashFile(Q) = bufferFlash(Q)
+        Next Q
+        For Q = 0 To 1023
+            bufferFlashFile(Q + 1024) = bufferFlash(Q + 2048)
+        Next Q
+
+        'Режим работы: номер в младшей тетраде
+        Dim rbRezhim() As RadioButton = {rbSensorsCAN, rbCalibratorDUT, rbSummator, rbSummator1rashod, rbDifference01, rbDifference02,
+                                         rbAnalogSensor, rbChastotnSensor, rbImpulsSensor, rbTenzoSensors, rbSystemWeight}
+        For Q = 0 To rbRezhim.Length - 1
+            If rbRezhim(Q).Checked Then bufferFlashFile(2060 - 1024) = (bufferFlashFile(2060 - 1024) And &HF0) Or Q
+        Next Q
+
+        'Интерфейсы и протоколы
+        sBitCAN(2060, &H10, rbInternalNetworkKline.Checked)
+        sBitCAN(2060, &H20, rbExternalNetworkKline.Checked)
+        sBitCAN(2060, &H40, rbAnalogInput.Checked)
+        sBitCAN(2060, &H80, rbImpulsInput.Checked)
+        sBitCAN(2061, &H1, rbChastotnInput.Checked)
+        sBitCAN(2061, &H2, cbPodtagkaKline.Checked)
+        sBitCAN(2061, &H4, rbKlineProtocolKline.Checked)
+        sBitCAN(2061, &H8, rbOmnicommProtocolKline.Checked)
+        sBitCAN(2061, &H10, rbModBUSProtocolKline.Checked)
+        sBitCAN(2061, &H80, rbInternalNetworkRS485_1.Checked)
+        sBitCAN(2062, &H1, rbExternalNetworkRS485_1.Checked)
+        sBitCAN(2062, &H2, cbPodtagkaRS485_1.Checked)
+        sBitCAN(2062, &H4, cbTerminatorRS485_1.Checked)
+        sBitCAN(2062, &H8, rbKlineProtocolRS485_1.Checked)
+        sBitCAN(2062, &H10, rbOmnicommProtocolRS485_1.Checked)
+        sBitCAN(2062, &H20, rbModBUSProtocolRS485_1.Checked)
+        sBitCAN(2062, &H80, rbCAN.Checked)
+        sBitCAN(2063, &H1, rbInternalNetworkRS485_2.Checked)
+        sBitCAN(2063, &H2, rbExternalNetworkRS485_2.Checked)
+        sBitCAN(2063, &H4, cbPodtuagkaRS485_2_CAN.Checked)
+        sBitCAN(2063, &H8, cbTerminatorRS485_2_CAN.Checked)
+        sBitCAN(2063, &H10, rbJ1939Protocol.Checked)
+        sBitCAN(2063, &H20, rbKlineProtocolRS485_2.Checked)
+        sBitCAN(2063, &H40, rbOmnicmmProtocolRS485_2.Checked)
+        sBitCAN(2063, &H80, rbModBUSProtocolRS485_2.Checked)
+
+        'Импульсный вход, пороги (в тысячных) и коэффициенты
+        sZapisCAN(2064, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbNormImp.Text) * 1000)))
+        sZapisCAN(2068, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbDifXX.Text) * 1000)))
+        sZapisCAN(2072, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbDifPeregryz.Text) * 1000)))
+        sZapisCAN(2076, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbDifNakr.Text) * 1000)))
+        sZapisCAN(2080, BitConverter.GetBytes(Convert.ToSingle(fChislo(cbXXKoef.Text))))
+        sZapisCAN(2084, BitConverter.GetBytes(Convert.ToSingle(fChislo(cbNominKoef.Text))))
+        sZapisCAN(2088, BitConverter.GetBytes(Convert.ToSingle(fChislo(cbPeregrKoef.Text))))
+        'Скорости, адрес дисплея, нагрузка, смещение аналогового входа
+        sZapisCAN(2096, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbSpeedRS485_1.Text))))
+        sZapisCAN(2100, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbSpeedRS485_2.Text))))
+        sZapisCAN(2104, BitConverter.GetBytes(Convert.ToUInt32(fChislo(cbAdrDisplayCAN.Text))))
+        sZapisCAN(2124, BitConverter.GetBytes(Convert.ToSingle(fChislo(cbMaxLoad.Text))))
+        sZapisCAN(2136, BitConverter.GetBytes(Convert.ToSingle(fChislo(cbSmeschenieAnalog.Text))))
+
+        'Сумматор
+        sZapisCAN(2140, BitConverter.GetBytes(Convert.ToUInt16(fChislo(cbAddrSumm.Text))))
+        sBitCAN(2142, &H1, cbAddrSummIgnor.Checked)
+        sBitCAN(2142, &H2, cbPasivSummator.Checked)
+        For Q = 0 To Math.Min(DTSumm.Rows.Count, 10) - 1
+            With DTSumm.Rows(Q)
+                sZapisCAN(2144 + Q * 16, BitConverter.GetBytes(Convert.ToUInt32(fChislo(.Item(1).ToString))))
+                sZapisCAN(2148 + Q * 16, BitConverter.GetBytes(Convert.ToUInt32(fChislo(.Item(2).ToString) * 1000)))
+                sZapisCAN(2152 + Q * 16, BitConverter.GetBytes(Convert.ToUInt16(fChislo(.Item(4).ToString))))
+                sZapisCAN(2154 + Q * 16, BitConverter.GetBytes(Convert.ToUInt16(fChislo(.Item(3).ToString))))
+                bRezhim = bufferFlashFile(2156 - 1024 + Q * 16) And &HE0
+                Select Case .Item(5).ToString
+                    Case "Dominator" : bufferFlashFile(2156 - 1024 + Q * 16) = bRezhim
+                    Case "Direct Delta +" : bufferFlashFile(2156 - 1024 + Q * 16) = bRezhim Or &H1
+                    Case "Direct Delta -" : bufferFlashFile(2156 - 1024 + Q * 16) = bRezhim Or &H11
+                    Case "DifferenceT" : bufferFlashFile(2156 - 1024 + Q * 16) = bRezhim Or &H2
+                End Select
+            End With
+        Next Q
+
+        'Настройки LLS: байт 2304 + TabIndex
+        For Each ctlControl As Object In gbSettingsLLSProtocol.Controls
+            If TypeOf ctlControl Is ComboBox Then
+                bufferFlashFile(2304 - 1024 + ctlControl.TabIndex) = CByte(fChislo(ctlControl.Text))
+            End If
+        Next
+        sZapisCAN(2316, BitConverter.GetBytes(Convert.ToUInt32(fChislo(tbPeridGroup.Text))))
+        sZapisCAN(2320, BitConverter.GetBytes(Convert.ToUInt32(fChislo(tbDelay.Text))))
+        sZapisCAN(2324, BitConverter.GetBytes(Convert.ToUInt32(fChislo(tbPorogPeregr.Text))))
+        sBitCAN(2328, &H1, cbAutoVydacha.Checked)
+
+        'Сеть тензодатчиков: бит включения по TabIndex и адрес, на своих местах (выше блока 1024..2047)
+        For Each ctlControl As Object In gbTruckTenzo.Controls
+            If TypeOf ctlControl Is ComboBox Then sTenzoCAN(3096, 3104, ctlControl)
+        Next
+        For Each ctlControl As Object In gbTrailerTenzo.Controls
+            If TypeOf ctlControl Is ComboBox Then sTenzoCAN(3164, 3172, ctlControl)
+        Next
+
+        sRaschetTablic()
+    End Sub
+
+    Private Sub sBitCAN(ByVal iAdres As Integer, ByVal bMaska As Byte, ByVal bVkl As Boolean)
+        If bVkl Then
+            bufferFlashFile(iAdres - 1024) = bufferFlashFile(iAdres - 1024) Or bMaska
+        Else
+            bufferFlashFile(iAdres - 1024) = bufferFlashFile(iAdres - 1024) And (Not bMaska)
+        End If
+    End Sub
+
+    Private Sub sZapisCAN(ByVal iAdres As Integer, ByVal bytes() As Byte)
+        Array.Copy(bytes, 0, bufferFlashFile, iAdres - 1024, bytes.Length)
+    End Sub
+
+    Private Sub sTenzoCAN(ByVal iMaska As Integer, ByVal iAdres As Integer, ByVal cb As ComboBox)
+        Dim n As Integer = cb.TabIndex
+        Dim iAdrTenzo As Integer = CInt(Val("&H" & cb.Text))
+        Dim bBit As Byte = 1 << (n Mod 4)
+        If iAdrTenzo <> 0 Then
+            bufferFlashFile(iMaska + 12 * (n \ 4)) = bufferFlashFile(iMaska + 12 * (n \ 4)) Or bBit
+            bufferFlashFile(iAdres + 12 * (n \ 4) + n Mod 4) = iAdrTenzo
+        Else
+            bufferFlashFile(iMaska + 12 * (n \ 4)) = bufferFlashFile(iMaska + 12 * (n \ 4)) And (Not bBit)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads a number as psKonfigKalibrTarir does: Decimal parsing first, Val as the fallback.
+    ''' </summary>
+    Private Function fChislo(ByVal strChislo As String) As Decimal
+        Try
+            Return Convert.ToDecimal(strChislo)
+        Catch ex As Exception
+            Return CDec(Val(strChislo))
+        End Try
+    End Function
+
     Sub sRaschetTablic()
         Dim Q As Integer
         Dim summ As Decimal
