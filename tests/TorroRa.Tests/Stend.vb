@@ -1,0 +1,127 @@
+Imports System.Reflection
+Imports System.Threading
+Imports DeviceStub
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The test bench: the device stand-in on one end of a pty pair and the program, started as the
+''' user starts it (My.Application), on the other. Calls into the form go through its own thread.
+''' </summary>
+Public NotInheritable Class Stend
+    Implements IDisposable
+
+    Public ReadOnly Pribor As Pribor
+    Public ReadOnly Papka As String = Path.Combine(Path.GetTempPath(), "torrora-" & Guid.NewGuid().ToString("N"))
+    Public Forma As Global.TorroRa.TorroRa
+    Private socat As Process
+    Private ReadOnly prilozhenie As Thread
+
+    Shared Sub New()
+        Dim nastroiki As String = Path.Combine(Path.GetTempPath(), "torrora-settings")
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", nastroiki)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", nastroiki)
+    End Sub
+
+    ''' <param name="pribor">The stand-in; Nothing leaves the saved port without a device.</param>
+    ''' <param name="yazyk">The saved language the program starts with.</param>
+    Public Sub New(Optional ByVal pribor As Pribor = Nothing, Optional ByVal yazyk As String = "Eng", Optional ByVal kalibrovka As Boolean = False)
+        Directory.CreateDirectory(Papka)
+        Me.Pribor = pribor
+        Global.TorroRa.My.Settings.Reload()
+        Global.TorroRa.My.Settings.Language = yazyk
+        Global.TorroRa.My.Settings.Kalibrovka = kalibrovka
+        Global.TorroRa.My.Settings.ComPort = Path.Combine(Papka, "prog")
+        If pribor IsNot Nothing Then
+            Dim dev As String = PtyPara()
+            Dim t As New Thread(Sub()
+                                    Try
+                                        pribor.Rabota(dev)
+                                    Catch ex As Exception
+                                    End Try
+                                End Sub)
+            t.IsBackground = True
+            t.Start()
+        End If
+        Global.TorroRa.My.Settings.Save()
+        prilozhenie = New Thread(Sub() Call New Global.TorroRa.My.MyApplication().Run(New String() {}))
+        prilozhenie.SetApartmentState(ApartmentState.STA)
+        prilozhenie.IsBackground = True
+        prilozhenie.Start()
+        Ozhidat(Function() Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().Any(), 20)
+        Forma = Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().First()
+    End Sub
+
+    ''' <summary>Links a new pty pair at Papka/dev and Papka/prog and returns the device end.</summary>
+    Public Function PtyPara() As String
+        Dim dev As String = Path.Combine(Papka, "dev"), prog As String = Path.Combine(Papka, "prog")
+        socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & dev & " pty,raw,echo=0,link=" & prog) With {.UseShellExecute = False})
+        Ozhidat(Function() File.Exists(dev) AndAlso File.Exists(prog), 10)
+        Return dev
+    End Function
+
+    Public Shared Sub Ozhidat(ByVal uslovie As Func(Of Boolean), Optional ByVal sekund As Integer = 30)
+        Dim konec As DateTime = DateTime.Now.AddSeconds(sekund)
+        While Not uslovie()
+            If DateTime.Now > konec Then Throw New TimeoutException("the awaited state did not come")
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Forma.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(ByVal a As Action)
+        Forma.Invoke(a)
+    End Sub
+
+    ''' <summary>Waits until the form shows the state, reading it on the form's thread.</summary>
+    Public Sub Zhdat(ByVal uslovie As Func(Of Boolean), Optional ByVal sekund As Integer = 30)
+        Ozhidat(Function() Ui(uslovie), sekund)
+    End Sub
+
+    ''' <summary>Clicks a control as a user does, without waiting for what it opens.</summary>
+    Public Sub Nazhat(ByVal knopka As Object)
+        Forma.BeginInvoke(New MethodInvoker(Sub()
+                                                If TypeOf knopka Is Button Then CType(knopka, Button).PerformClick() Else CType(knopka, ToolStripItem).PerformClick()
+                                            End Sub))
+    End Sub
+
+    ''' <summary>Waits for a dialog other than the main form and returns it.</summary>
+    Public Function Dialog(Optional ByVal sekund As Integer = 30) As Form
+        Dim d As Form = Nothing
+        Ozhidat(Function()
+                    d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot Forma AndAlso f.Visible)
+                    Return d IsNot Nothing
+                End Function, sekund)
+        Return d
+    End Function
+
+    ''' <summary>Waits for a message box, answers it with the button named, and returns its text.</summary>
+    Public Function Soobshenie(Optional ByVal otvet As String = "OK", Optional ByVal sekund As Integer = 30) As String
+        Dim d As Form = Dialog(sekund)
+        Dim tekst As String = CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d))
+        d.Invoke(New MethodInvoker(Sub() d.Controls.OfType(Of Button)().First(Function(b) b.Text = otvet).PerformClick()))
+        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Return tekst
+    End Function
+
+    ''' <summary>Waits until the program has read the device: the counters and the configuration.</summary>
+    Public Sub Prochital()
+        Zhdat(Function() Not Forma.lbWorkTime.Text.EndsWith("_"), 60)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Forma.Invoke(New MethodInvoker(Sub() Forma.Close()))
+            prilozhenie.Join(10000)
+        Catch ex As Exception
+        End Try
+        If socat IsNot Nothing AndAlso Not socat.HasExited Then socat.Kill()
+        Try
+            Directory.Delete(Papka, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class
