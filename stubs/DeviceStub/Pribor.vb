@@ -86,7 +86,10 @@ Public Class Pribor
         Next
         Zapis(m, 2316, 1000UI) : Zapis(m, 2320, 10UI) : Zapis(m, 2324, 10000UI) : m(2328) = 1
         m(2820) = 1 : m(2821) = 1 : m(2822) = 2026 Mod 256 : m(2823) = 2026 \ 256
-        m(3096) = &H1 : m(3104) = &HC0 : m(3164) = &H0
+        For i As Integer = 3072 To 3231 ' the strain-sensor map; its last window is not empty
+            m(i) = 0
+        Next
+        m(3096) = &H1 : m(3104) = &HC0
         Dim tablica As Single(,) = {{990, 0}, {1000, 0}, {3000, 0.05F}, {3030, 1000000}}
         For i As Integer = 0 To 3
             Zapis(m, 4096 + i * 8, tablica(i, 0))

@@ -16,6 +16,7 @@ Public NotInheritable Class Stend
     Public Forma As Global.TorroRa.TorroRa
     Private socat As Process
     Private ReadOnly prilozhenie As Thread
+    Private oshibka As Exception
 
     Shared Sub New()
         Dim nastroiki As String = Path.Combine(Path.GetTempPath(), "torrora-settings")
@@ -44,11 +45,20 @@ Public NotInheritable Class Stend
             t.Start()
         End If
         Global.TorroRa.My.Settings.Save()
-        prilozhenie = New Thread(Sub() Call New Global.TorroRa.My.MyApplication().Run(New String() {}))
+        prilozhenie = New Thread(Sub()
+                                     Try
+                                         Call New Global.TorroRa.My.MyApplication().Run(New String() {})
+                                     Catch ex As Exception
+                                         oshibka = ex
+                                     End Try
+                                 End Sub)
         prilozhenie.SetApartmentState(ApartmentState.STA)
         prilozhenie.IsBackground = True
         prilozhenie.Start()
-        Ozhidat(Function() Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().Any(), 20)
+        Ozhidat(Function()
+                    If oshibka IsNot Nothing Then Throw New InvalidOperationException("the program did not start", oshibka)
+                    Return Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().Any()
+                End Function, 20)
         Forma = Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().First()
     End Sub
 
@@ -81,10 +91,16 @@ Public NotInheritable Class Stend
         Ozhidat(Function() Ui(uslovie), sekund)
     End Sub
 
-    ''' <summary>Clicks a control as a user does, without waiting for what it opens.</summary>
+    ''' <summary>Clicks a button or menu item as a user does, on its tab, without waiting for what it opens.</summary>
     Public Sub Nazhat(ByVal knopka As Object)
         Forma.BeginInvoke(New MethodInvoker(Sub()
-                                                If TypeOf knopka Is Button Then CType(knopka, Button).PerformClick() Else CType(knopka, ToolStripItem).PerformClick()
+                                                If TypeOf knopka Is ToolStripItem Then CType(knopka, ToolStripItem).PerformClick() : Exit Sub
+                                                Dim c As Control = CType(knopka, Control)
+                                                While c IsNot Nothing AndAlso Not TypeOf c Is TabPage
+                                                    c = c.Parent
+                                                End While
+                                                If c IsNot Nothing Then Forma.TabControl1.SelectedTab = CType(c, TabPage)
+                                                CType(knopka, Button).PerformClick()
                                             End Sub))
     End Sub
 
@@ -111,6 +127,24 @@ Public NotInheritable Class Stend
     Public Sub Prochital()
         Zhdat(Function() Not Forma.lbWorkTime.Text.EndsWith("_"), 60)
     End Sub
+
+    ''' <summary>
+    ''' Clicks a save button and waits until the program has written the device (access granted,
+    ''' then the reset that ends the write) and read it back (access asked again after the read).
+    ''' </summary>
+    Public Sub Sohranit(ByVal knopka As Button)
+        Zhdat(Function() Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+        Nazhat(knopka)
+        Ozhidat(Function() Pribor.Dostup, 30)
+        Ozhidat(Function() Not Pribor.Dostup, 60)
+        Ozhidat(Function() Pribor.Dostup, 60)
+    End Sub
+
+    ''' <summary>The taring table as shown: "№ value volume" rows joined by "|".</summary>
+    Public Function Tablica() As String
+        Return Ui(Function() String.Join("|", Forma.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells(0).FormattedValue) <> "").Select(
+                      Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.FormattedValue)))))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
