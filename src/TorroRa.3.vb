@@ -825,6 +825,7 @@ Partial Public Class TorroRa
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "В доступе отказано!" 'бода не отвечает или не верный адрес порта
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 60 'PC1
+                    Exit Sub
                 End If
 
                 If iKontrolAdresa = iPage Then          'Если текущий адрес страницы равенадресу записи данных

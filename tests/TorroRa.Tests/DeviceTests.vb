@@ -54,7 +54,6 @@ Public Class DeviceTests
                      Assert.Equal("10000", f.tbPorogPeregr.Text)
                      Assert.True(f.cbAutoVydacha.Checked)
                  End Sub)
-            s.Ui(Sub() s.Forma.TabControl1.SelectedTab = s.Forma.TabPage3)
             Assert.Equal("1 1000 0|2 3000 100", s.Tablica())
             s.Pribor.Pamyat(2104) = 7
             s.Nazhat(s.Forma.btnReReadAll)

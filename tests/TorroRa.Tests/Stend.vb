@@ -140,10 +140,13 @@ Public NotInheritable Class Stend
         Ozhidat(Function() Pribor.Dostup, 60)
     End Sub
 
-    ''' <summary>The taring table as shown: "№ value volume" rows joined by "|".</summary>
+    ''' <summary>
+    ''' The table the taring tab shows, "№ value volume" rows joined by "|". It is read from the grid's
+    ''' data source: Mono's DataGridView can miss rows added while its tab is hidden.
+    ''' </summary>
     Public Function Tablica() As String
-        Return Ui(Function() String.Join("|", Forma.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells(0).FormattedValue) <> "").Select(
-                      Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.FormattedValue)))))
+        Return Ui(Function() String.Join("|", CType(Forma.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(
+                      Function(r) String.Join(" ", r.ItemArray))))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
