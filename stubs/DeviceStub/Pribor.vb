@@ -47,6 +47,8 @@ Public Class Pribor
     Public ZagruzchikA6 As Boolean
     ''' <summary>Number of the firmware packet that a line fault spoils once (0: none).</summary>
     Public OshibkaPaketa As Integer
+    ''' <summary>The line is cut: nothing reaches the device.</summary>
+    Public Obryv As Boolean
 
     Private ReadOnly vhod As New List(Of Byte)
     Private oknoZagruzchika As Boolean
@@ -123,6 +125,7 @@ Public Class Pribor
     Public Function Priem(ByVal dannye As IEnumerable(Of Byte)) As List(Of Byte)
         Dim otvet As New List(Of Byte)
         SyncLock Me
+            If Obryv Then Return otvet
             vhod.AddRange(dannye)
             While vhod.Count > 0
                 If rezhimZagruzki > 0 OrElse (oknoZagruzchika AndAlso vhod(0) = &H5A) Then

@@ -123,6 +123,16 @@ Public NotInheritable Class Stend
         Return tekst
     End Function
 
+    ''' <summary>Answers a file dialog with the path given, or cancels it when the path is Nothing.</summary>
+    Public Sub Fayl(ByVal put As String)
+        Dim d As Form = Dialog()
+        d.Invoke(New MethodInvoker(Sub()
+                                       If put IsNot Nothing Then d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = put
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(put Is Nothing, "Cancel", "Open") OrElse (put IsNot Nothing AndAlso b.Text = "Save")).PerformClick()
+                                   End Sub))
+        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+    End Sub
+
     ''' <summary>Waits until the program has read the device: the counters and the configuration.</summary>
     Public Sub Prochital()
         Zhdat(Function() Not Forma.lbWorkTime.Text.EndsWith("_"), 60)
