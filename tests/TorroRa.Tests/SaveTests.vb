@@ -9,15 +9,6 @@ Public Class SaveTests
         Return p
     End Function
 
-    Private Shared Sub Yacheyka(ByVal s As Stend, ByVal grid As DataGridView, ByVal stroka As Integer, ByVal kolonka As Integer, ByVal znachenie As Object)
-        s.Ui(Sub() s.Forma.TabControl1.SelectedTab = CType(grid.Parent, TabPage))
-        s.Zhdat(Function() grid.Rows.Count > stroka)
-        s.Ui(Sub()
-                 Dim imya As String = CType(grid.DataSource, DataTable).Columns(kolonka).ColumnName
-                 grid.Rows(stroka).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = imya).Index).Value = znachenie
-             End Sub)
-    End Sub
-
     <Fact>
     Public Sub SavesChangesOnEveryTab_AndReadsThemBack_TwiceInARow()
         Using s As New Stend(BezDatchikov())
@@ -33,8 +24,8 @@ Public Class SaveTests
                      f.cbAutoVydacha.Checked = False
                      f.cbPasivSummator.Checked = True
                  End Sub)
-            Yacheyka(s, f.DataGridView3, 0, 1, 77)
-            Yacheyka(s, f.DataGridView1, 1, 1, 4000)
+            s.Yacheyka(f.DataGridView3, 0, 1, 77)
+            s.Yacheyka(f.DataGridView1, 1, 1, 4000)
             s.Sohranit(f.btnSaveData)
 
             Dim m() As Byte = s.Pribor.Pamyat
@@ -66,11 +57,11 @@ Public Class SaveTests
         Using s As New Stend(BezDatchikov())
             s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
             Dim obraz() As Byte = CType(s.Pribor.Pamyat.Clone(), Byte())
-            Yacheyka(s, s.Forma.DataGridView1, 0, 2, 5)
+            s.Yacheyka(s.Forma.DataGridView1, 0, 2, 5)
             s.Nazhat(s.Forma.btnKalibrTarir)
             Assert.Equal("Erroneous Data Table Taring! Volume in the first row must be 0. Meaning Detector with an empty Tank..", s.Soobshenie())
-            Yacheyka(s, s.Forma.DataGridView1, 0, 2, 0)
-            Yacheyka(s, s.Forma.DataGridView1, 1, 1, 1000)
+            s.Yacheyka(s.Forma.DataGridView1, 0, 2, 0)
+            s.Yacheyka(s.Forma.DataGridView1, 1, 1, 1000)
             s.Nazhat(s.Forma.btnSaveDataWeight)
             Assert.Equal("Erroneous Data Table Taring! The previous Value of the Detector can not be greater than or equal to the following.", s.Soobshenie())
             Threading.Thread.Sleep(1000)

@@ -25,25 +25,16 @@ Public NotInheritable Class Stend
     End Sub
 
     ''' <param name="pribor">The stand-in; Nothing leaves the saved port without a device.</param>
-    ''' <param name="yazyk">The saved language the program starts with.</param>
-    Public Sub New(Optional ByVal pribor As Pribor = Nothing, Optional ByVal yazyk As String = "Eng", Optional ByVal kalibrovka As Boolean = False)
+    ''' <param name="yazyk">The saved language the program starts with; Nothing keeps the saved one.</param>
+    ''' <param name="kalibrovka">The saved calibration mode; Nothing keeps the saved one.</param>
+    Public Sub New(Optional ByVal pribor As Pribor = Nothing, Optional ByVal yazyk As String = "Eng", Optional ByVal kalibrovka As Boolean? = False)
         Directory.CreateDirectory(Papka)
         Me.Pribor = pribor
         Global.TorroRa.My.Settings.Reload()
-        Global.TorroRa.My.Settings.Language = yazyk
-        Global.TorroRa.My.Settings.Kalibrovka = kalibrovka
+        If yazyk IsNot Nothing Then Global.TorroRa.My.Settings.Language = yazyk
+        If kalibrovka.HasValue Then Global.TorroRa.My.Settings.Kalibrovka = kalibrovka.Value
         Global.TorroRa.My.Settings.ComPort = Path.Combine(Papka, "prog")
-        If pribor IsNot Nothing Then
-            Dim dev As String = PtyPara()
-            Dim t As New Thread(Sub()
-                                    Try
-                                        pribor.Rabota(dev)
-                                    Catch ex As Exception
-                                    End Try
-                                End Sub)
-            t.IsBackground = True
-            t.Start()
-        End If
+        If pribor IsNot Nothing Then Podklyuchit(pribor)
         Global.TorroRa.My.Settings.Save()
         prilozhenie = New Thread(Sub()
                                      Try
@@ -61,6 +52,20 @@ Public NotInheritable Class Stend
                 End Function, 20)
         Forma = Application.OpenForms.OfType(Of Global.TorroRa.TorroRa)().First()
     End Sub
+
+    ''' <summary>Puts the stand-in on a new pty pair and returns the program's end of it.</summary>
+    Public Function Podklyuchit(ByVal pribor As Pribor) As String
+        Dim dev As String = PtyPara()
+        Dim t As New Thread(Sub()
+                                Try
+                                    pribor.Rabota(dev)
+                                Catch ex As Exception
+                                End Try
+                            End Sub)
+        t.IsBackground = True
+        t.Start()
+        Return Path.Combine(Papka, "prog")
+    End Function
 
     ''' <summary>Links a new pty pair at Papka/dev and Papka/prog and returns the device end.</summary>
     Public Function PtyPara() As String
@@ -123,14 +128,44 @@ Public NotInheritable Class Stend
         Return tekst
     End Function
 
-    ''' <summary>Answers a file dialog with the path given, or cancels it when the path is Nothing.</summary>
-    Public Sub Fayl(ByVal put As String)
+    ''' <summary>
+    ''' Answers a file dialog with the path given, or cancels it when the path is Nothing; returns the
+    ''' file name the dialog offered.
+    ''' </summary>
+    Public Function Fayl(ByVal put As String) As String
         Dim d As Form = Dialog()
+        Dim imya As String = Nothing
         d.Invoke(New MethodInvoker(Sub()
-                                       If put IsNot Nothing Then d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = put
+                                       Dim pole As ComboBox = d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox))
+                                       imya = pole.Text
+                                       If put IsNot Nothing Then pole.Text = put
                                        d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(put Is Nothing, "Cancel", "Open") OrElse (put IsNot Nothing AndAlso b.Text = "Save")).PerformClick()
                                    End Sub))
         Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Return imya
+    End Function
+
+    ''' <summary>Answers an input box with the text given, or cancels it when the text is Nothing; returns its prompt.</summary>
+    Public Function Vvod(ByVal tekst As String) As String
+        Dim d As Form = Dialog()
+        Dim podskazka As String = Nothing
+        d.Invoke(New MethodInvoker(Sub()
+                                       podskazka = d.Controls.OfType(Of Label)().First().Text
+                                       If tekst IsNot Nothing Then d.Controls.OfType(Of TextBox)().First().Text = tekst
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(tekst Is Nothing, "Cancel", "OK")).PerformClick()
+                                   End Sub))
+        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Return podskazka
+    End Function
+
+    ''' <summary>Sets a cell of a table on its tab as a user types it; the column is the data table's.</summary>
+    Public Sub Yacheyka(ByVal grid As DataGridView, ByVal stroka As Integer, ByVal kolonka As Integer, ByVal znachenie As Object)
+        Ui(Sub() Forma.TabControl1.SelectedTab = CType(grid.Parent, TabPage))
+        Zhdat(Function() grid.Rows.Count > stroka)
+        Ui(Sub()
+               Dim imya As String = CType(grid.DataSource, DataTable).Columns(kolonka).ColumnName
+               grid.Rows(stroka).Cells(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = imya).Index).Value = znachenie
+           End Sub)
     End Sub
 
     ''' <summary>Waits until the program has read the device: the counters and the configuration.</summary>
@@ -152,12 +187,22 @@ Public NotInheritable Class Stend
 
     ''' <summary>
     ''' The table the taring tab shows, "№ value volume" rows joined by "|". It is read from the grid's
-    ''' data source: Mono's DataGridView can miss rows added while its tab is hidden.
+    ''' data source: Mono's DataGridView can miss rows added while its tab is hidden, and adds an empty
+    ''' row of its own when the current cell moves; rows with neither value nor volume are left out.
     ''' </summary>
     Public Function Tablica() As String
-        Return Ui(Function() String.Join("|", CType(Forma.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(
+        Return Ui(Function() String.Join("|", CType(Forma.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow)().Where(
+                      Function(r) Not IsDBNull(r(1)) OrElse Not IsDBNull(r(2))).Select(
                       Function(r) String.Join(" ", r.ItemArray))))
     End Function
+
+    Public Sub ZhdatTablicu(ByVal ozhidaetsya As String)
+        Try
+            Ozhidat(Function() Tablica() = ozhidaetsya, 10)
+        Catch ex As TimeoutException
+            Assert.Equal(ozhidaetsya, Tablica())
+        End Try
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
