@@ -19,7 +19,7 @@ Public Class ConfigTabTests
                        ("rbSensorsCAN", "rbCAN rbJ1939Protocol cbTerminatorRS485_2_CAN"),
                        ("rbSystemWeight", "rbInternalNetworkKline rbOmnicommProtocolKline cbPodtagkaKline rbExternalNetworkRS485_1 rbOmnicommProtocolRS485_1 rbExternalNetworkRS485_2 rbOmnicmmProtocolRS485_2")}
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             For Each r In rezhimy
                 Dim vybrany() As String = s.Ui(Function()
                                                      CType(s.Forma.gbMode.Controls(r.Item1), RadioButton).Checked = True
@@ -37,7 +37,7 @@ Public Class ConfigTabTests
     <Fact>
     Public Sub TypeRS_KeepsRS485_1_CANAndJ1939Disabled()
         Using s As New Stend(New Pribor With {.Tip = 53})
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             s.Ui(Sub()
                      Assert.Equal("Sensor Type: TELVETIA Display RS", s.Forma.lbTipPrib.Text)
                      Assert.False(s.Forma.rbTenzoSensors.Enabled Or s.Forma.rbSensorsCAN.Enabled)

@@ -27,7 +27,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub ReadsTheConfigurationOnEveryTab_AndAgainOnReadData()
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             s.Ui(Sub()
                      Dim f As Global.TorroRa.TorroRa = s.Forma
                      Assert.True(f.rbSummator.Checked)

@@ -12,7 +12,7 @@ Public Class SaveTests
     <Fact>
     Public Sub SavesChangesOnEveryTab_AndReadsThemBack_TwiceInARow()
         Using s As New Stend(BezDatchikov())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             Dim f As Global.TorroRa.TorroRa = s.Forma
             s.Ui(Sub()
                      f.rbImpulsSensor.Checked = True
@@ -55,7 +55,7 @@ Public Class SaveTests
     <Fact>
     Public Sub BadTaringTable_IsRefusedWithItsMessage_AndNothingIsWritten()
         Using s As New Stend(BezDatchikov())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             Dim obraz() As Byte = CType(s.Pribor.Pamyat.Clone(), Byte())
             s.Yacheyka(s.Forma.DataGridView1, 0, 2, 5)
             s.Nazhat(s.Forma.btnKalibrTarir)
@@ -72,7 +72,7 @@ Public Class SaveTests
     <Fact>
     Public Sub RefusedAccess_ShowsAccessDenied_AndNothingIsWritten()
         Using s As New Stend(BezDatchikov(&H1111))
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             Dim obraz() As Byte = CType(s.Pribor.Pamyat.Clone(), Byte())
             s.Ui(Sub() s.Forma.cbSpeedRS485_1.Text = "57600")
             s.Nazhat(s.Forma.btnSaveDataDif)

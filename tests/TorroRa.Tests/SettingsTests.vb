@@ -56,7 +56,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Language_SwitchesEveryText_QueriesTheDeviceAgain_AndHoldsAtTheNextStart()
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             s.Nazhat(s.Forma.tsmRus)
             s.Zhdat(Function() s.Forma.lbTipPrib.Text = "Тип прибора: TELVETIA Display CAN")
             s.Ui(Sub()

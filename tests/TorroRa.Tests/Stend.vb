@@ -96,17 +96,25 @@ Public NotInheritable Class Stend
         Ozhidat(Function() Ui(uslovie), sekund)
     End Sub
 
-    ''' <summary>Clicks a button or menu item as a user does, on its tab, without waiting for what it opens.</summary>
+    ''' <summary>
+    ''' Clicks a button or menu item as a user does, on its tab, once it can be clicked, without waiting
+    ''' for what it opens.
+    ''' </summary>
     Public Sub Nazhat(ByVal knopka As Object)
-        Forma.BeginInvoke(New MethodInvoker(Sub()
-                                                If TypeOf knopka Is ToolStripItem Then CType(knopka, ToolStripItem).PerformClick() : Exit Sub
-                                                Dim c As Control = CType(knopka, Control)
-                                                While c IsNot Nothing AndAlso Not TypeOf c Is TabPage
-                                                    c = c.Parent
-                                                End While
-                                                If c IsNot Nothing Then Forma.TabControl1.SelectedTab = CType(c, TabPage)
-                                                CType(knopka, Button).PerformClick()
-                                            End Sub))
+        If TypeOf knopka Is ToolStripItem Then
+            Forma.BeginInvoke(New MethodInvoker(Sub() CType(knopka, ToolStripItem).PerformClick()))
+            Exit Sub
+        End If
+        Dim b As Button = CType(knopka, Button)
+        Ui(Sub()
+               Dim c As Control = b
+               While c IsNot Nothing AndAlso Not TypeOf c Is TabPage
+                   c = c.Parent
+               End While
+               If c IsNot Nothing Then Forma.TabControl1.SelectedTab = CType(c, TabPage)
+           End Sub)
+        Zhdat(Function() b.CanSelect)
+        Forma.BeginInvoke(New MethodInvoker(Sub() b.PerformClick()))
     End Sub
 
     ''' <summary>Waits for a dialog other than the main form and returns it.</summary>
@@ -168,6 +176,11 @@ Public NotInheritable Class Stend
            End Sub)
     End Sub
 
+    ''' <summary>Waits until the program has read the device's configuration.</summary>
+    Public Sub Zagruzil()
+        Zhdat(Function() Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+    End Sub
+
     ''' <summary>Waits until the program has read the device: the counters and the configuration.</summary>
     Public Sub Prochital()
         Zhdat(Function() Not Forma.lbWorkTime.Text.EndsWith("_"), 60)
@@ -178,7 +191,7 @@ Public NotInheritable Class Stend
     ''' then the reset that ends the write) and read it back (access asked again after the read).
     ''' </summary>
     Public Sub Sohranit(ByVal knopka As Button)
-        Zhdat(Function() Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+        Zagruzil()
         Nazhat(knopka)
         Ozhidat(Function() Pribor.Dostup, 30)
         Ozhidat(Function() Not Pribor.Dostup, 60)

@@ -5,7 +5,7 @@ Public Class TableTests
     <Fact>
     Public Sub EditsTheTaringTable_MoveAddDelete_AndNoLeavesIt()
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             s.Nazhat(s.Forma.btnAddZapis)
             s.ZhdatTablicu("1 1000 0|2 3000 100|3 0 10.5")
             s.Ui(Sub() s.Forma.DataGridView1.CurrentCell = s.Forma.DataGridView1.Rows(1).Cells(0))
@@ -33,7 +33,7 @@ Public Class TableTests
     <Fact>
     Public Sub ConfigurationFile_SavesTheDeviceImage_AndLoadsIntoEveryTab()
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             Dim put As String = Path.Combine(s.Papka, "konfig.sav")
             s.Nazhat(s.Forma.tsmiSaveKonfToFile)
             Assert.StartsWith("52123456_" & DateTime.Now.ToString("yyMMdd"), s.Fayl(put))
@@ -63,7 +63,7 @@ Public Class TableTests
     <Fact>
     Public Sub TaringFile_WritesRowsIn1251_AndReadsThemBack()
         Using s As New Stend(New Pribor())
-            s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Loading Data is finished", 60)
+            s.Zagruzil()
             Dim put As String = Path.Combine(s.Papka, "tarirovka.sat")
             s.Nazhat(s.Forma.tsmiSaveTarrToFile)
             s.Fayl(put)
