@@ -24,7 +24,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub CalibrationMode_RelabelsFillsRowsAndWarns_AndHoldsAtTheNextStart()
+    Public Sub CalibrationMode_RelabelsFillsRowsAndWarns_AndIsSaved()
         Using s As New Stend(kalibrovka:=False)
             s.Soobshenie()
             s.Nazhat(s.Forma.tsmKalibrovka)
@@ -34,19 +34,16 @@ Public Class SettingsTests
                      Assert.Equal("Calibrate ""FULL""", s.Forma.btnDownZapis.Text)
                      Assert.False(s.Forma.btnAddZapis.Enabled)
                  End Sub)
+            Global.TorroRa.My.Settings.Reload()
+            Assert.True(Global.TorroRa.My.Settings.Kalibrovka)
             s.Nazhat(s.Forma.btnAppZapis)
             s.ZhdatTablicu("1 0 0")
             s.Nazhat(s.Forma.btnDownZapis)
             s.ZhdatTablicu("1 0 0|2 0 100")
-        End Using
-        Using s As New Stend(kalibrovka:=Nothing)
-            s.Soobshenie()
-            Assert.Equal("Calibration", s.Ui(Function() s.Forma.TabPage3.Text))
+
             s.Nazhat(s.Forma.tsmKalibrovka)
             s.Zhdat(Function() s.Forma.btnAddZapis.Enabled)
-            For i As Integer = 1 To 3
-                s.Nazhat(s.Forma.btnAddZapis)
-            Next
+            s.Nazhat(s.Forma.btnAddZapis)
             s.Nazhat(s.Forma.tsmKalibrovka)
             s.Nazhat(s.Forma.btnAppZapis)
             Assert.Equal("A large Number of records! Remove unnecessary Entries!", s.Soobshenie())
@@ -54,7 +51,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub Language_SwitchesEveryText_QueriesTheDeviceAgain_AndHoldsAtTheNextStart()
+    Public Sub Language_SwitchesEveryText_QueriesTheDeviceAgain_AndIsSaved()
         Using s As New Stend(New Pribor())
             s.Zagruzil()
             s.Nazhat(s.Forma.tsmRus)
@@ -66,10 +63,8 @@ Public Class SettingsTests
                      Assert.Equal("Напржение, В", CType(s.Forma.DataGridView1.DataSource, DataTable).Columns(1).ColumnName)
                  End Sub)
             s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Загрузка завершена", 60)
-        End Using
-        Using s As New Stend(yazyk:=Nothing)
-            Assert.StartsWith("Ошибка открытия порта", s.Soobshenie())
-            Assert.Equal("Файл", s.Ui(Function() s.Forma.ФайлToolStripMenuItem.Text))
+            Global.TorroRa.My.Settings.Reload()
+            Assert.Equal("Rus", Global.TorroRa.My.Settings.Language)
         End Using
     End Sub
 

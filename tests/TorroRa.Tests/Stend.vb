@@ -12,7 +12,10 @@ Public NotInheritable Class Stend
     Implements IDisposable
 
     Public ReadOnly Pribor As Pribor
-    Public ReadOnly Papka As String = Path.Combine(Path.GetTempPath(), "torrora-" & Guid.NewGuid().ToString("N"))
+    ''' <summary>
+    ''' Short, since Mono's file dialog can hang under Xvfb when a typed name scrolls its text box.
+    ''' </summary>
+    Public ReadOnly Papka As String = Path.Combine(Path.GetTempPath(), "tr" & Guid.NewGuid().ToString("N").Substring(0, 6))
     Public Forma As Global.TorroRa.TorroRa
     Private socat As Process
     Private ReadOnly prilozhenie As Thread
@@ -84,12 +87,19 @@ Public NotInheritable Class Stend
     End Sub
 
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(Forma.Invoke(f), T)
+        Return CType(Vyzov(Forma, f), T)
     End Function
 
     Public Sub Ui(ByVal a As Action)
-        Forma.Invoke(a)
+        Vyzov(Forma, a)
     End Sub
+
+    ''' <summary>Runs a call on the thread of the window given, waiting a minute at most.</summary>
+    Private Shared Function Vyzov(ByVal okno As Control, ByVal d As [Delegate]) As Object
+        Dim r As IAsyncResult = okno.BeginInvoke(d)
+        If Not r.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("the window did not answer")
+        Return okno.EndInvoke(r)
+    End Function
 
     ''' <summary>Waits until the form shows the state, reading it on the form's thread.</summary>
     Public Sub Zhdat(ByVal uslovie As Func(Of Boolean), Optional ByVal sekund As Integer = 30)
@@ -131,7 +141,7 @@ Public NotInheritable Class Stend
     Public Function Soobshenie(Optional ByVal otvet As String = "OK", Optional ByVal sekund As Integer = 30) As String
         Dim d As Form = Dialog(sekund)
         Dim tekst As String = CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d))
-        d.Invoke(New MethodInvoker(Sub() d.Controls.OfType(Of Button)().First(Function(b) b.Text = otvet).PerformClick()))
+        Vyzov(d, New MethodInvoker(Sub() d.Controls.OfType(Of Button)().First(Function(b) b.Text = otvet).PerformClick()))
         Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
         Return tekst
     End Function
@@ -143,7 +153,7 @@ Public NotInheritable Class Stend
     Public Function Fayl(ByVal put As String) As String
         Dim d As Form = Dialog()
         Dim imya As String = Nothing
-        d.Invoke(New MethodInvoker(Sub()
+        Vyzov(d, New MethodInvoker(Sub()
                                        Dim pole As ComboBox = d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox))
                                        imya = pole.Text
                                        If put IsNot Nothing Then pole.Text = put
@@ -157,7 +167,7 @@ Public NotInheritable Class Stend
     Public Function Vvod(ByVal tekst As String) As String
         Dim d As Form = Dialog()
         Dim podskazka As String = Nothing
-        d.Invoke(New MethodInvoker(Sub()
+        Vyzov(d, New MethodInvoker(Sub()
                                        podskazka = d.Controls.OfType(Of Label)().First().Text
                                        If tekst IsNot Nothing Then d.Controls.OfType(Of TextBox)().First().Text = tekst
                                        d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(tekst Is Nothing, "Cancel", "OK")).PerformClick()
@@ -219,7 +229,7 @@ Public NotInheritable Class Stend
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
-            Forma.Invoke(New MethodInvoker(Sub() Forma.Close()))
+            Vyzov(Forma, New MethodInvoker(Sub() Forma.Close()))
             prilozhenie.Join(10000)
         Catch ex As Exception
         End Try

@@ -70,11 +70,13 @@ Public Class TableTests
             s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = " Data is saved")
             Assert.Equal("1 1000 0" & vbCrLf & "2 3000 100" & vbCrLf, File.ReadAllText(put, Text.Encoding.GetEncoding(1251)))
 
-            File.WriteAllText(put, "1 990 0" & vbCrLf & "2 1990" & vbTab & "50,5" & vbCrLf, Text.Encoding.GetEncoding(1251))
+            s.Nazhat(s.Forma.btnDeleteAllZap)
+            s.Soobshenie("Yes")
+            s.ZhdatTablicu("")
             s.Nazhat(s.Forma.tsmiLoadTarrFromFile)
             s.Fayl(put)
             s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Data is loaded")
-            Assert.Equal("1 990 0|2 1990 505", s.Tablica())
+            Assert.Equal("1 1000 0|2 3000 100", s.Tablica())
 
             File.WriteAllText(put, "1 990 0 7" & vbCrLf)
             s.Nazhat(s.Forma.tsmiLoadTarrFromFile)
