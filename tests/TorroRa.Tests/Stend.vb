@@ -25,6 +25,7 @@ Public NotInheritable Class Stend
         Dim nastroiki As String = Path.Combine(Path.GetTempPath(), "torrora-settings")
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", nastroiki)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", nastroiki)
+        AddHandler AppDomain.CurrentDomain.UnhandledException, Sub(o, e) Console.Error.WriteLine("Unhandled in the test host: " & e.ExceptionObject.ToString())
     End Sub
 
     ''' <param name="pribor">The stand-in; Nothing leaves the saved port without a device.</param>
