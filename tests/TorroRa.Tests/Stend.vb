@@ -138,12 +138,21 @@ Public NotInheritable Class Stend
         Return d
     End Function
 
+    ''' <summary>Runs the answer on the dialog's thread, clicking the first button named, and waits until the dialog has closed.</summary>
+    Private Shared Sub Otvetit(ByVal d As Form, ByVal otvet As Action, ByVal ParamArray knopki() As String)
+        Vyzov(d, New MethodInvoker(Sub()
+                                       otvet()
+                                       d.Controls.OfType(Of Button)().First(Function(b) knopki.Contains(b.Text)).PerformClick()
+                                   End Sub))
+        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+    End Sub
+
     ''' <summary>Waits for a message box, answers it with the button named, and returns its text.</summary>
     Public Function Soobshenie(Optional ByVal otvet As String = "OK", Optional ByVal sekund As Integer = 30) As String
         Dim d As Form = Dialog(sekund)
         Dim tekst As String = CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d))
-        Vyzov(d, New MethodInvoker(Sub() d.Controls.OfType(Of Button)().First(Function(b) b.Text = otvet).PerformClick()))
-        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Otvetit(d, Sub()
+                   End Sub, otvet)
         Return tekst
     End Function
 
@@ -154,13 +163,11 @@ Public NotInheritable Class Stend
     Public Function Fayl(ByVal put As String) As String
         Dim d As Form = Dialog()
         Dim imya As String = Nothing
-        Vyzov(d, New MethodInvoker(Sub()
-                                       Dim pole As ComboBox = d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox))
-                                       imya = pole.Text
-                                       If put IsNot Nothing Then pole.Text = put
-                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(put Is Nothing, "Cancel", "Open") OrElse (put IsNot Nothing AndAlso b.Text = "Save")).PerformClick()
-                                   End Sub))
-        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Otvetit(d, Sub()
+                       Dim pole As ComboBox = d.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox))
+                       imya = pole.Text
+                       If put IsNot Nothing Then pole.Text = put
+                   End Sub, If(put Is Nothing, {"Cancel"}, {"Open", "Save"}))
         Return imya
     End Function
 
@@ -168,12 +175,10 @@ Public NotInheritable Class Stend
     Public Function Vvod(ByVal tekst As String) As String
         Dim d As Form = Dialog()
         Dim podskazka As String = Nothing
-        Vyzov(d, New MethodInvoker(Sub()
-                                       podskazka = d.Controls.OfType(Of Label)().First().Text
-                                       If tekst IsNot Nothing Then d.Controls.OfType(Of TextBox)().First().Text = tekst
-                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = If(tekst Is Nothing, "Cancel", "OK")).PerformClick()
-                                   End Sub))
-        Ozhidat(Function() Not Application.OpenForms.Cast(Of Form)().Contains(d), 10)
+        Otvetit(d, Sub()
+                       podskazka = d.Controls.OfType(Of Label)().First().Text
+                       If tekst IsNot Nothing Then d.Controls.OfType(Of TextBox)().First().Text = tekst
+                   End Sub, If(tekst Is Nothing, "Cancel", "OK"))
         Return podskazka
     End Function
 
