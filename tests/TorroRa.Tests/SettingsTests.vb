@@ -51,20 +51,23 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub Language_SwitchesEveryText_QueriesTheDeviceAgain_AndIsSaved()
-        Using s As New Stend(New Pribor())
-            s.Zagruzil()
-            s.Nazhat(s.Forma.tsmRus)
-            s.Zhdat(Function() s.Forma.lbTipPrib.Text = "Тип прибора: TELVETIA Display CAN")
-            s.Ui(Sub()
-                     Assert.Equal("Информация", s.Forma.TabPage2.Text)
-                     Assert.Equal("Сохранить данные", s.Forma.btnSaveData.Text)
-                     Assert.Equal("Адрес", CType(s.Forma.DataGridView3.DataSource, DataTable).Columns(1).ColumnName)
-                     Assert.Equal("Напржение, В", CType(s.Forma.DataGridView1.DataSource, DataTable).Columns(1).ColumnName)
-                 End Sub)
+    Public Sub Language_SwitchesEveryText_QueriesTheDeviceAgain_AndIsSavedWithTheOtherSettings()
+        If Directory.Exists(Stend.Nastroiki) Then Directory.Delete(Stend.Nastroiki, True)
+        Using s As New Stend(New Pribor(), yazyk:=Nothing, kalibrovka:=Nothing)
             s.Zhdat(Function() s.Forma.tsslbLoadInd.Text = "Загрузка завершена", 60)
+            s.Nazhat(s.Forma.tsmEng)
+            s.Zhdat(Function() s.Forma.lbTipPrib.Text = "Sensor Type: TELVETIA Display CAN")
+            s.Ui(Sub()
+                     Assert.Equal("Information", s.Forma.TabPage2.Text)
+                     Assert.Equal("Save data", s.Forma.btnSaveData.Text)
+                     Assert.Equal("Address", CType(s.Forma.DataGridView3.DataSource, DataTable).Columns(1).ColumnName)
+                     Assert.Equal("Voltage, V", CType(s.Forma.DataGridView1.DataSource, DataTable).Columns(1).ColumnName)
+                 End Sub)
+            s.Zagruzil()
             Global.TorroRa.My.Settings.Reload()
-            Assert.Equal("Rus", Global.TorroRa.My.Settings.Language)
+            Assert.Equal("Eng", Global.TorroRa.My.Settings.Language)
+            Assert.Equal(Path.Combine(s.Papka, "prog"), Global.TorroRa.My.Settings.ComPort)
+            Assert.False(Global.TorroRa.My.Settings.Kalibrovka)
         End Using
     End Sub
 

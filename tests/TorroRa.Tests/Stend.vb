@@ -20,11 +20,12 @@ Public NotInheritable Class Stend
     Private socat As Process
     Private ReadOnly prilozhenie As Thread
     Private oshibka As Exception
+    ''' <summary>Where the program's saved settings are kept during the tests.</summary>
+    Public Shared ReadOnly Nastroiki As String = Path.Combine(Path.GetTempPath(), "torrora-settings")
 
     Shared Sub New()
-        Dim nastroiki As String = Path.Combine(Path.GetTempPath(), "torrora-settings")
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", nastroiki)
-        Environment.SetEnvironmentVariable("XDG_DATA_HOME", nastroiki)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Nastroiki)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Nastroiki)
         AddHandler AppDomain.CurrentDomain.UnhandledException, Sub(o, e) Console.Error.WriteLine("Unhandled in the test host: " & e.ExceptionObject.ToString())
     End Sub
 
