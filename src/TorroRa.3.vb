@@ -112,11 +112,12 @@ Partial Public Class TorroRa
                     iFaza = 55
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "Загрузка завершена"
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Loading Data is finished"
-                    ' Any exception from sRazborFlash is discarded, and phase 55 follows anyway.
+                    ' An exception from sRazborFlash shows the load as failed; phase 55 follows anyway.
                     Try
                         sRazborFlash(bufferFlash)
                     Catch ex As Exception
-
+                        If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
 
                 Else
@@ -337,11 +338,12 @@ Partial Public Class TorroRa
 
                 Timer1.Interval = 150
                 ' An address above the expected one means access was refused. The phase drops to
-                ' 60, and the Else below still sends one more access request in this tick.
+                ' 60 and the tick ends there.
                 If iKontrolAdresa > iPage Then                          'Если текущий адрес страницы больше чем адрес записи данных
                     If tsmRus.Checked = True Then tsslbLoadInd.Text = "В доступе отказано!" 'бода не отвечает или не верный адрес порта
                     If tsmEng.Checked = True Then tsslbLoadInd.Text = "Access denied!"
                     iFaza = 60 'PC1
+                    Exit Sub
                 End If
 
                 If iKontrolAdresa = iPage Then          'Если текущий адрес страницы равенадресу записи данных
@@ -811,7 +813,8 @@ Partial Public Class TorroRa
                     Try
                         sRazborFlashRS(bufferFlash)
                     Catch ex As Exception
-
+                        If tsmRus.Checked = True Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
+                        If tsmEng.Checked = True Then tsslbLoadInd.Text = "Error! Data is not loaded!"
                     End Try
 
                 Else

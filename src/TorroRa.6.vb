@@ -552,7 +552,7 @@ Partial Public Class TorroRa
         ' The name is the device type, the serial number padded to six digits, then yyMMdd_HHmmss.
         ' Type 52 with serial 123 starts with "52000123_".
         SaveFileDialog1.FileName = iTipPribora.ToString + Format(u32SerNom, "000000") + "_" + Format((Date.Now.Year Mod 100), "00") + Format((Date.Now.Month), "00") + Format((Date.Now.Day), "00") + "_" + Format((Date.Now.Hour), "00") + Format((Date.Now.Minute), "00") + Format((Date.Now.Second), "00")
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim SaveFile As String
 
@@ -651,6 +651,7 @@ Partial Public Class TorroRa
                     Exit Sub
                 End If
             End If
+            Exit Sub
 
         End If
         If iTipPribora = 70 Then

@@ -61,9 +61,9 @@ Partial Public Class TorroRa
         Else
             Exit Sub
         End If
+        Dim cmdReadPort As IO.StreamReader = Nothing
         Try
             Dim b() As String
-            Dim cmdReadPort As IO.StreamReader
             Dim strReadPort As String
             Dim j As Integer
             cmdReadPort = New IO.StreamReader(s, System.Text.Encoding.GetEncoding(1251))
@@ -99,6 +99,7 @@ Partial Public Class TorroRa
             If tsmRus.Checked Then tsslbLoadInd.Text = "Данные загружены"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Data is loaded"
         Catch ex As System.Exception
+            If cmdReadPort IsNot Nothing Then cmdReadPort.Close()
             If tsmRus.Checked Then tsslbLoadInd.Text = "Ошибка! Данные не загружены!"
             If tsmEng.Checked Then tsslbLoadInd.Text = "Error! Data is not loaded!"
         End Try

@@ -40,6 +40,16 @@ Public Class SettingsTests
             s.ZhdatTablicu("1 0 0")
             s.Nazhat(s.Forma.btnDownZapis)
             s.ZhdatTablicu("1 0 0|2 0 100")
+            s.Ui(Sub() s.Forma.DataGridView1.CurrentCell = s.Forma.DataGridView1.Rows(1).Cells(0))
+            ' Mono's grid adds empty rows to the table when the current cell moves; they go again.
+            s.Ui(Sub()
+                     Dim tablica As DataTable = CType(s.Forma.DataGridView1.DataSource, DataTable)
+                     While tablica.Rows.Count > 2
+                         tablica.Rows.RemoveAt(2)
+                     End While
+                 End Sub)
+            s.Nazhat(s.Forma.btnAppZapis)
+            Assert.Equal("1 0 0|2 0 100", s.Tablica())
 
             s.Nazhat(s.Forma.tsmKalibrovka)
             s.Zhdat(Function() s.Forma.btnAddZapis.Enabled)
