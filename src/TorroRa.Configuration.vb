@@ -233,7 +233,7 @@ Partial Public Class TorroRa
     ''' puts it in place, and the strain-sensor map at 3096..3231 where it is read. Bytes that the form
     ''' does not show keep what was read from the device.
     ''' </summary>
-    Private Sub psKofigCAN()
+    Private Sub psKonfigCAN()
         Dim Q As Integer
         Dim bRezhim As Byte
 

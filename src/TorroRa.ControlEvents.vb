@@ -178,7 +178,7 @@ Partial Public Class TorroRa
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPodtagkaKline.CheckedChanged
+    Private Sub cbPodtagkaKline_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPodtagkaKline.CheckedChanged
 
     End Sub
 
@@ -226,34 +226,34 @@ Partial Public Class TorroRa
     End Sub
 
     Private Sub btnSaveData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveData.Click
-        ' 52 and 53 go to psKofigCAN, 50 goes to psKonfigKalibrTarir, and any other iTipPribora
+        ' 52 and 53 go to psKonfigCAN, 50 goes to psKonfigKalibrTarir, and any other iTipPribora
         ' does nothing. The same dispatch is repeated in every save and configuration button
         ' handler below, so keep them identical.
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnSaveDataImp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDataImp.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnKalibrTarir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKalibrTarir.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnKonfig1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKonfig1.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnSaveDataTenzo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDataTenzo.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnSaveDataDif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDataDif.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
     Private Sub btnSaveDataWeight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDataWeight.Click
-        If iTipPribora = 52 Or iTipPribora = 53 Then psKofigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
+        If iTipPribora = 52 Or iTipPribora = 53 Then psKonfigCAN() Else If iTipPribora = 50 Then psKonfigKalibrTarir()
     End Sub
 
 

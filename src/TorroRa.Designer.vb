@@ -87,7 +87,7 @@ Partial Class TorroRa
         Me.lbXX = New System.Windows.Forms.Label
         Me.cbNormImp = New System.Windows.Forms.ComboBox
         Me.lbNormImp = New System.Windows.Forms.Label
-        Me.btnReRead = New System.Windows.Forms.TabPage
+        Me.tpKonfig = New System.Windows.Forms.TabPage
         Me.btnSaveData = New System.Windows.Forms.Button
         Me.GroupBox13 = New System.Windows.Forms.GroupBox
         Me.cbTipPribora = New System.Windows.Forms.ComboBox
@@ -247,7 +247,7 @@ Partial Class TorroRa
         Me.gbImpulsSettings.SuspendLayout()
         Me.cbKoefImp.SuspendLayout()
         Me.gbPorogMode.SuspendLayout()
-        Me.btnReRead.SuspendLayout()
+        Me.tpKonfig.SuspendLayout()
         Me.GroupBox13.SuspendLayout()
         Me.gbMode.SuspendLayout()
         Me.gbInterfaces.SuspendLayout()
@@ -955,20 +955,20 @@ Partial Class TorroRa
         Me.lbNormImp.TabIndex = 0
         Me.lbNormImp.Text = "Объем импульса, мл"
         '
-        'btnReRead
+        'tpKonfig
         '
-        Me.btnReRead.Controls.Add(Me.btnSaveData)
-        Me.btnReRead.Controls.Add(Me.GroupBox13)
-        Me.btnReRead.Controls.Add(Me.gbMode)
-        Me.btnReRead.Controls.Add(Me.btnReReadAll)
-        Me.btnReRead.Controls.Add(Me.gbInterfaces)
-        Me.btnReRead.Location = New System.Drawing.Point(4, 22)
-        Me.btnReRead.Name = "btnReRead"
-        Me.btnReRead.Padding = New System.Windows.Forms.Padding(3)
-        Me.btnReRead.Size = New System.Drawing.Size(756, 400)
-        Me.btnReRead.TabIndex = 2
-        Me.btnReRead.Text = "Конфигурация"
-        Me.btnReRead.UseVisualStyleBackColor = True
+        Me.tpKonfig.Controls.Add(Me.btnSaveData)
+        Me.tpKonfig.Controls.Add(Me.GroupBox13)
+        Me.tpKonfig.Controls.Add(Me.gbMode)
+        Me.tpKonfig.Controls.Add(Me.btnReReadAll)
+        Me.tpKonfig.Controls.Add(Me.gbInterfaces)
+        Me.tpKonfig.Location = New System.Drawing.Point(4, 22)
+        Me.tpKonfig.Name = "tpKonfig"
+        Me.tpKonfig.Padding = New System.Windows.Forms.Padding(3)
+        Me.tpKonfig.Size = New System.Drawing.Size(756, 400)
+        Me.tpKonfig.TabIndex = 2
+        Me.tpKonfig.Text = "Конфигурация"
+        Me.tpKonfig.UseVisualStyleBackColor = True
         '
         'btnSaveData
         '
@@ -1652,7 +1652,7 @@ Partial Class TorroRa
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.TabControl1.Controls.Add(Me.TabPage2)
-        Me.TabControl1.Controls.Add(Me.btnReRead)
+        Me.TabControl1.Controls.Add(Me.tpKonfig)
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabPage6)
@@ -2494,7 +2494,7 @@ Partial Class TorroRa
         Me.cbKoefImp.PerformLayout()
         Me.gbPorogMode.ResumeLayout(False)
         Me.gbPorogMode.PerformLayout()
-        Me.btnReRead.ResumeLayout(False)
+        Me.tpKonfig.ResumeLayout(False)
         Me.GroupBox13.ResumeLayout(False)
         Me.GroupBox13.PerformLayout()
         Me.gbMode.ResumeLayout(False)

@@ -15,7 +15,7 @@ Partial Class TorroRa
     Friend WithEvents lbXX As System.Windows.Forms.Label
     Friend WithEvents cbNormImp As System.Windows.Forms.ComboBox
     Friend WithEvents lbNormImp As System.Windows.Forms.Label
-    Friend WithEvents btnReRead As System.Windows.Forms.TabPage
+    Friend WithEvents tpKonfig As System.Windows.Forms.TabPage
     Friend WithEvents gbMode As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
     Friend WithEvents tbSerNom As System.Windows.Forms.TextBox

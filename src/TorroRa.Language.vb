@@ -236,7 +236,7 @@ Partial Public Class TorroRa
 
         btnReReadImp.Text = "Прочесть данные"
         btnSaveDataImp.Text = "Сохранить данные"
-        btnReRead.Text = "Конфигурация"
+        tpKonfig.Text = "Конфигурация"
 
         TabPage1.Text = "Импульсный датчик"
         TabPage2.Text = "Информация"
@@ -474,7 +474,7 @@ Partial Public Class TorroRa
 
         btnReReadImp.Text = "Read data"
         btnSaveDataImp.Text = "Save data"
-        btnReRead.Text = "Configuration"
+        tpKonfig.Text = "Configuration"
 
         TabPage1.Text = "Flow meter (pulse)"
         TabPage2.Text = "Information"
