@@ -129,11 +129,6 @@ Partial Public Class TorroRa
         tbSerNom.Visible = False
         Label10.Visible = False
 
-        Dim size As Point 'Изменение размера формы
-        size = CType(TabControl1.Size, Point) 'Изменение размера формы
-        size.X = size.X + 32 'Изменение размера формы
-        size.Y = size.Y + 122 'Изменение размера формы
-
         Me.Text = "TELVETIA DISPLAY CAN(RS) User Configurator v2.0" 'Отобразить версию программы
     End Sub
 
@@ -365,7 +360,7 @@ Partial Public Class TorroRa
         ' Elements 3 and 4 are already set, so the device gets the full address; only the index
         ' into bufferFlashFile is rebased. Example: &HE010 reads bufferFlashFile(&H10). iAdress is
         ' ByVal, so the caller's value is unchanged.
-        If iTipPribora = &H35 Or iTipPribora = &H34 Then 'Для поздних типов приборов
+        If iTipPribora = 53 Or iTipPribora = 52 Then 'Для поздних типов приборов
             iAdress = iAdress - &HE000
         End If
         For i As Integer = 0 To iKolDat - 1 'Данные для записи
@@ -550,7 +545,7 @@ Partial Public Class TorroRa
         Dim ArrPortNames As String() 'Буфер в котором храним все имена портов
         ArrPortNames = Ports.SerialPort.GetPortNames() 'Получить имена всех портов
         Dim str, strAllPortNames As String
-        str = "" : str = "" : strAllPortNames = ""
+        str = "" : strAllPortNames = ""
         For Each str In ArrPortNames
             strAllPortNames = (strAllPortNames & str & " ")
         Next
@@ -659,7 +654,7 @@ Partial Public Class TorroRa
         Try
             ' The new row takes the current value of uiDetektorTar.
             DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = uiDetektorTar
-        Catch caa As Exception
+        Catch ex As Exception
             DTDate.Rows(DTDate.Rows.Count - 1).Item(1) = 0
         End Try
 
@@ -668,7 +663,7 @@ Partial Public Class TorroRa
         If DTDate.Rows.Count > 1 Then
             Try
                 DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 10.5
-            Catch caa As Exception
+            Catch ex As Exception
                 DTDate.Rows(DTDate.Rows.Count - 1).Item(2) = 0
             End Try
         Else
@@ -703,7 +698,7 @@ Partial Public Class TorroRa
             For i As Integer = 0 To DTDate.Rows.Count - 1
                 DTDate.Rows(i).Item(0) = i + 1
             Next
-        Catch qwe As Exception
+        Catch ex As Exception
 
         End Try
     End Sub

@@ -31,10 +31,6 @@ Partial Public Class TorroRa
         End If
         Dim delitel As Single
         Dim startZnen As UInt32
-        Try
-        Catch ex As Exception
-
-        End Try
 
         bytes = BitConverter.GetBytes(startZnen)
         bufferFlashFile(1072) = bytes(0)
@@ -48,82 +44,46 @@ Partial Public Class TorroRa
         Else
             bufferFlashFile(1039) = bufferFlashFile(1039) And &HFE
         End If
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(startZnen)
         bufferFlashFile(1040) = bytes(0)
         bufferFlashFile(1041) = bytes(1)
         bufferFlashFile(1042) = bytes(2)
         bufferFlashFile(1043) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(startZnen)
         bufferFlashFile(1044) = bytes(0)
         bufferFlashFile(1045) = bytes(1)
         bufferFlashFile(1046) = bytes(2)
         bufferFlashFile(1047) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(startZnen)
         bufferFlashFile(1048) = bytes(0)
         bufferFlashFile(1049) = bytes(1)
         bufferFlashFile(1050) = bytes(2)
         bufferFlashFile(1051) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(startZnen)
         bufferFlashFile(1052) = bytes(0)
         bufferFlashFile(1053) = bytes(1)
         bufferFlashFile(1054) = bytes(2)
         bufferFlashFile(1055) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(delitel)
         bufferFlashFile(1056) = bytes(0)
         bufferFlashFile(1057) = bytes(1)
         bufferFlashFile(1058) = bytes(2)
         bufferFlashFile(1059) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(delitel)
         bufferFlashFile(1060) = bytes(0)
         bufferFlashFile(1061) = bytes(1)
         bufferFlashFile(1062) = bytes(2)
         bufferFlashFile(1063) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(delitel)
         bufferFlashFile(1064) = bytes(0)
         bufferFlashFile(1065) = bytes(1)
         bufferFlashFile(1066) = bytes(2)
         bufferFlashFile(1067) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(delitel)
         bufferFlashFile(1100) = bytes(0)
         bufferFlashFile(1101) = bytes(1)
         bufferFlashFile(1102) = bytes(2)
         bufferFlashFile(1103) = bytes(3)
-        Try
-        Catch ex As Exception
-
-        End Try
         bytes = BitConverter.GetBytes(delitel)
         bufferFlashFile(1112) = bytes(0)
         bufferFlashFile(1113) = bytes(1)
@@ -658,22 +618,22 @@ Partial Public Class TorroRa
             'если замер по выносному
         Else
             Try
-                Dim inttmp As Integer
+                Dim iStroka As Integer
                 ' When no row is current, the resulting exception is swallowed and nothing moves.
-                inttmp = DataGridView1.CurrentRow.Index
-                Dim obj As Integer
-                Dim decimaltmp As Decimal
+                iStroka = DataGridView1.CurrentRow.Index
+                Dim iZnachenie As Integer
+                Dim dObem As Decimal
                 ' Swaps the detector and volume with the row above, leaving column 0 numbering in
                 ' place; the first row cannot move up.
-                If inttmp > 0 Then
-                    obj = DTDate.Rows(inttmp - 1).Item(1)
-                    DTDate.Rows(inttmp - 1).Item(1) = DTDate.Rows(inttmp).Item(1)
-                    DTDate.Rows(inttmp).Item(1) = obj
-                    decimaltmp = DTDate.Rows(inttmp - 1).Item(2)
-                    DTDate.Rows(inttmp - 1).Item(2) = DTDate.Rows(inttmp).Item(2)
-                    DTDate.Rows(inttmp).Item(2) = decimaltmp
+                If iStroka > 0 Then
+                    iZnachenie = DTDate.Rows(iStroka - 1).Item(1)
+                    DTDate.Rows(iStroka - 1).Item(1) = DTDate.Rows(iStroka).Item(1)
+                    DTDate.Rows(iStroka).Item(1) = iZnachenie
+                    dObem = DTDate.Rows(iStroka - 1).Item(2)
+                    DTDate.Rows(iStroka - 1).Item(2) = DTDate.Rows(iStroka).Item(2)
+                    DTDate.Rows(iStroka).Item(2) = dObem
                     ' The selection follows the moved row, so repeated clicks keep moving it.
-                    DataGridView1.CurrentCell = DataGridView1.Rows.Item(inttmp - 1).Cells(0)
+                    DataGridView1.CurrentCell = DataGridView1.Rows.Item(iStroka - 1).Cells(0)
                 End If
             Catch ex As Exception
 
@@ -711,25 +671,22 @@ Partial Public Class TorroRa
                 End If
 
             End If
-            If iTipPribora = 70 Then
-
-            End If
         Else
             Try
 
-                Dim inttmp As Integer
-                inttmp = DataGridView1.CurrentRow.Index
-                Dim obj As Integer
-                Dim decimaltmp As Decimal
+                Dim iStroka As Integer
+                iStroka = DataGridView1.CurrentRow.Index
+                Dim iZnachenie As Integer
+                Dim dObem As Decimal
                 ' The last row cannot move down; the swap mirrors the move-up handler.
-                If inttmp < DTDate.Rows.Count - 1 Then
-                    obj = DTDate.Rows(inttmp + 1).Item(1)
-                    DTDate.Rows(inttmp + 1).Item(1) = DTDate.Rows(inttmp).Item(1)
-                    DTDate.Rows(inttmp).Item(1) = obj
-                    decimaltmp = DTDate.Rows(inttmp + 1).Item(2)
-                    DTDate.Rows(inttmp + 1).Item(2) = DTDate.Rows(inttmp).Item(2)
-                    DTDate.Rows(inttmp).Item(2) = decimaltmp
-                    DataGridView1.CurrentCell = DataGridView1.Rows.Item(inttmp + 1).Cells(0)
+                If iStroka < DTDate.Rows.Count - 1 Then
+                    iZnachenie = DTDate.Rows(iStroka + 1).Item(1)
+                    DTDate.Rows(iStroka + 1).Item(1) = DTDate.Rows(iStroka).Item(1)
+                    DTDate.Rows(iStroka).Item(1) = iZnachenie
+                    dObem = DTDate.Rows(iStroka + 1).Item(2)
+                    DTDate.Rows(iStroka + 1).Item(2) = DTDate.Rows(iStroka).Item(2)
+                    DTDate.Rows(iStroka).Item(2) = dObem
+                    DataGridView1.CurrentCell = DataGridView1.Rows.Item(iStroka + 1).Cells(0)
                 End If
             Catch ex As Exception
 

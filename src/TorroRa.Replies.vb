@@ -123,14 +123,12 @@ Partial Public Class TorroRa
         '** Чтение с прибора
         If bufferRXWork(2) = &H91 Then
             ' The address is 16 bits, low byte in byte 3 and high byte in byte 4.
-            dBufIn64 = New Decimal
             dBufIn64 = bufferRXWork(4)
             dBufIn64 *= &H100
             dBufIn64 += bufferRXWork(3)
             iKontrolAdresa = dBufIn64
         End If
         If bufferRXWork(2) = &H92 Then
-            dBufIn64 = New Decimal
             dBufIn64 = bufferRXWork(4)
             dBufIn64 *= &H100
             dBufIn64 += bufferRXWork(3)
@@ -139,7 +137,6 @@ Partial Public Class TorroRa
 
 
         If bufferRXWork(2) = &H90 Then
-            dBufIn64 = New Decimal
             dBufIn64 = bufferRXWork(4)
             dBufIn64 *= &H100
             dBufIn64 += bufferRXWork(3)
